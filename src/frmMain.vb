@@ -76,7 +76,7 @@ Public Class frmMain
 
             'show the tracking tables
             updatedDBInfo = New frmConnectionStrings(dbSS8_SX8_TT_SyncInfo, "Tracking Tables")
-            updatedDBInfo.Show()
+            updatedDBInfo.ShowDialog()
 
             ' When no updated info comes back, the current connection strings and scope name stay
             ' as they are.
@@ -94,7 +94,7 @@ Public Class frmMain
 
             'show the tracking tables
             updatedDBInfo = New frmConnectionStrings(dbSX8_SC35_TT_SyncInfo, "Tracking Tables")
-            updatedDBInfo.Show()
+            updatedDBInfo.ShowDialog()
 
             If Not updatedDBInfo.UpdatedDBInfo Is Nothing Then
 
