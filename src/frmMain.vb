@@ -32,7 +32,7 @@ Public Class frmMain
             .ScopeName = My.Settings.ScopeName
 
             'fill the table list based on list in My.Settings
-            'the FillSynTables will process Table,Table,Table as well as just a single table Table and filling the table names
+            'the FillSyncTables will process Table,Table,Table as well as just a single table Table and filling the table names
             .FillSyncTables(My.Settings.SyncTables)
 
         End With
@@ -52,7 +52,7 @@ Public Class frmMain
             .ScopeName = My.Settings.ScopeName
 
             'fill the table list based on list in My.Settings
-            'the FillSynTables will process Table,Table,Table as well as just a single table Table and filling the table names
+            'the FillSyncTables will process Table,Table,Table as well as just a single table Table and filling the table names
             .FillSyncTables(My.Settings.SyncTables)
 
         End With
