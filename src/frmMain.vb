@@ -70,39 +70,39 @@ Public Class frmMain
 
     Private Sub btnShowConnectionStrings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnShowConnectionStrings.Click
 
-        Dim updatedDBInfo As frmConnectionStrings = Nothing
+        Dim connectionStringsForm As frmConnectionStrings = Nothing
 
         If rbSS8_SX8_TrackingTables.Checked Then
 
             'show the tracking tables
-            updatedDBInfo = New frmConnectionStrings(dbSS8_SX8_TT_SyncInfo, "Tracking Tables")
-            updatedDBInfo.ShowDialog()
+            connectionStringsForm = New frmConnectionStrings(dbSS8_SX8_TT_SyncInfo, "Tracking Tables")
+            connectionStringsForm.ShowDialog()
 
             ' When no updated info comes back, the current connection strings and scope name stay
             ' as they are.
-            If Not updatedDBInfo.UpdatedDBInfo Is Nothing Then
+            If Not connectionStringsForm.UpdatedDBInfo Is Nothing Then
 
                 'reset the sync info properties
-                dbSS8_SX8_TT_SyncInfo.ScopeName = updatedDBInfo.UpdatedDBInfo.ScopeName
+                dbSS8_SX8_TT_SyncInfo.ScopeName = connectionStringsForm.UpdatedDBInfo.ScopeName
 
-                dbSS8_SX8_TT_SyncInfo.LocalConnectionString = updatedDBInfo.UpdatedDBInfo.LocalConnectionString
-                dbSS8_SX8_TT_SyncInfo.RemoteConnectionString = updatedDBInfo.UpdatedDBInfo.RemoteConnectionString
+                dbSS8_SX8_TT_SyncInfo.LocalConnectionString = connectionStringsForm.UpdatedDBInfo.LocalConnectionString
+                dbSS8_SX8_TT_SyncInfo.RemoteConnectionString = connectionStringsForm.UpdatedDBInfo.RemoteConnectionString
 
             End If
 
         ElseIf rbSX8_SC35_TrackingTables.Checked Then
 
             'show the tracking tables
-            updatedDBInfo = New frmConnectionStrings(dbSX8_SC35_TT_SyncInfo, "Tracking Tables")
-            updatedDBInfo.ShowDialog()
+            connectionStringsForm = New frmConnectionStrings(dbSX8_SC35_TT_SyncInfo, "Tracking Tables")
+            connectionStringsForm.ShowDialog()
 
-            If Not updatedDBInfo.UpdatedDBInfo Is Nothing Then
+            If Not connectionStringsForm.UpdatedDBInfo Is Nothing Then
 
                 'reset the sync info properties
-                dbSX8_SC35_TT_SyncInfo.ScopeName = updatedDBInfo.UpdatedDBInfo.ScopeName
+                dbSX8_SC35_TT_SyncInfo.ScopeName = connectionStringsForm.UpdatedDBInfo.ScopeName
 
-                dbSX8_SC35_TT_SyncInfo.LocalConnectionString = updatedDBInfo.UpdatedDBInfo.LocalConnectionString
-                dbSX8_SC35_TT_SyncInfo.RemoteConnectionString = updatedDBInfo.UpdatedDBInfo.RemoteConnectionString
+                dbSX8_SC35_TT_SyncInfo.LocalConnectionString = connectionStringsForm.UpdatedDBInfo.LocalConnectionString
+                dbSX8_SC35_TT_SyncInfo.RemoteConnectionString = connectionStringsForm.UpdatedDBInfo.RemoteConnectionString
 
             End If
 
