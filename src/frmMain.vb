@@ -150,8 +150,7 @@ Public Class frmMain
         ' This method never changes the value, so every line reports batching as disabled.
         Dim strBatchSpool As String = "Disabled"
 
-        Dim syncDate As DateTime = SyncStats.SyncEndTime
-        Dim timespent As TimeSpan = syncDate.Subtract(SyncStats.SyncStartTime())
+        Dim timespent As TimeSpan = SyncStats.SyncEndTime.Subtract(SyncStats.SyncStartTime())
         ' Fields are not zero-padded, and days are dropped. For example, 1 min 5.25 s prints as
         ' 0:1:5:250.
         Dim str As String = String.Format("Batching: {4} - Total Time To Synchronize = {0}:{1}:{2}:{3}", timespent.Hours, timespent.Minutes, timespent.Seconds, timespent.Milliseconds, strBatchSpool)
